@@ -1,0 +1,11 @@
+''' <summary>
+''' Master layout shared by content pages; its load handler adds nothing.
+''' </summary>
+Public Class Site
+    Inherits System.Web.UI.MasterPage
+
+    Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+
+    End Sub
+
+End Class

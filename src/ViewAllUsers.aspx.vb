@@ -1,0 +1,11 @@
+''' <summary>
+''' Lists registered users; Page_Load adds no logic of its own.
+''' </summary>
+Public Class ViewAllUsers
+    Inherits System.Web.UI.Page
+
+    Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+
+    End Sub
+
+End Class
