@@ -63,6 +63,11 @@ Public Class Browser
         Return WebUtility.HtmlDecode(Regex.Match(Page, "id=""[^""]*_" & id & """[^>]*>(.*?)</", RegexOptions.Singleline).Groups(1).Value)
     End Function
 
+    ''' <summary>The HTML of the table-rendered control (GridView, DataList, DetailsView) with the given ID.</summary>
+    Public Function Table(ByVal id As String) As String
+        Return Regex.Match(Page, "id=""[^""]*_" & id & """.*?</table>", RegexOptions.Singleline).Value
+    End Function
+
     Private Shared Function Attribute(ByVal tag As String, ByVal name As String) As String
         Return WebUtility.HtmlDecode(Regex.Match(tag, "\b" & name & "=""([^""]*)""").Groups(1).Value)
     End Function
@@ -82,10 +87,15 @@ Public Class Browser
         Dim signedIn As New Browser()
         signedIn.Open("Account/Login.aspx")
         signedIn.Post(New Dictionary(Of String, String) From {{"UserName", name}, {"Password", Password}, {"LoginButton", "Log In"}})
-        Assert.Contains(name, signedIn.Page)
+        Assert.Contains("Welcome <span>" & name & "</span>!", signedIn.Page)
         Return signedIn
     End Function
 
     Public Const Password As String = "Secret#1"
+
+    ''' <summary>A name no other test uses, e.g. "diner1a2b3c4d".</summary>
+    Public Shared Function Unique(ByVal prefix As String) As String
+        Return prefix & Guid.NewGuid().ToString("N").Substring(0, 8)
+    End Function
 
 End Class
