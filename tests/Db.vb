@@ -5,7 +5,7 @@ Public Module Db
 
     ''' <summary>Runs sql with the values bound to @p0, @p1, ... and returns the first column of its first row.</summary>
     Public Function Query(ByVal sql As String, ParamArray values() As Object) As Object
-        Using connection As New SqliteConnection("Data Source=" & Environment.GetEnvironmentVariable("SPIRIT_DB"))
+        Using connection As New SqliteConnection("Data Source=" & Environment.GetEnvironmentVariable("SPIRIT_DB") & ";Journal Mode=WAL")
             connection.Open()
             Using command As New SqliteCommand(sql, connection)
                 For i As Integer = 0 To values.Length - 1

@@ -1,6 +1,4 @@
 -- The site's database: SQLite through Mono.Data.Sqlite. The start creates Spirit.db from it.
--- WAL lets MyProfile write while a reader of its own still holds the file.
-PRAGMA journal_mode=WAL;
 
 -- Members, as Mono's SqliteMembershipProvider reads and writes them.
 CREATE TABLE Users (
