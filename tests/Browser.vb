@@ -20,8 +20,27 @@ Public Class Browser
         Return Take(Client.GetAsync(path).Result)
     End Function
 
-    ''' <summary>Posts the form with the named fields changed and the named file inputs filled.</summary>
+    ''' <summary>Posts the form with the named fields changed and the named file inputs ("id|file name") filled.</summary>
     Public Function Post(ByVal fields As Dictionary(Of String, String), Optional ByVal files As Dictionary(Of String, Byte()) = Nothing) As String
+        Dim values As Dictionary(Of String, String) = Form()
+        For Each field In fields
+            values(If(field.Key.StartsWith("__"), field.Key, FieldName(field.Key))) = field.Value
+        Next
+        Dim content As New MultipartFormDataContent()
+        For Each value In values
+            content.Add(New StringContent(value.Value), value.Key)
+        Next
+        If files IsNot Nothing Then
+            For Each file In files
+                content.Add(New ByteArrayContent(file.Value), FieldName(file.Key.Split("|"c)(0)), file.Key.Split("|"c)(1))
+            Next
+        End If
+        Dim action As String = WebUtility.HtmlDecode(Regex.Match(Page, "<form [^>]*action=""([^""]*)""").Groups(1).Value)
+        Return Take(Client.PostAsync(New Uri(Address, action), content).Result)
+    End Function
+
+    ''' <summary>What the page's form posts as it stands: hidden and text inputs, selected options, text areas.</summary>
+    Public Function Form() As Dictionary(Of String, String)
         Dim values As New Dictionary(Of String, String)
         For Each input As Match In Regex.Matches(Page, "<input ([^>]*)>")
             Dim kind As String = Attribute(input.Value, "type")
@@ -32,23 +51,10 @@ Public Class Browser
             If Not selected.Success Then selected = Regex.Match(list.Groups(2).Value, "<option value=""([^""]*)""")
             values(list.Groups(1).Value) = WebUtility.HtmlDecode(selected.Groups(1).Value)
         Next
-        For Each area As Match In Regex.Matches(Page, "<textarea name=""([^""]+)""[^>]*>(.*?)</textarea>", RegexOptions.Singleline)
+        For Each area As Match In Regex.Matches(Page, "<textarea [^>]*name=""([^""]+)""[^>]*>(?:\r?\n)?(.*?)</textarea>", RegexOptions.Singleline)
             values(area.Groups(1).Value) = WebUtility.HtmlDecode(area.Groups(2).Value)
         Next
-        For Each field In fields
-            values(If(field.Key.StartsWith("__"), field.Key, FieldName(field.Key))) = field.Value
-        Next
-        Dim form As New MultipartFormDataContent()
-        For Each value In values
-            form.Add(New StringContent(value.Value), value.Key)
-        Next
-        If files IsNot Nothing Then
-            For Each file In files
-                form.Add(New ByteArrayContent(file.Value), FieldName(file.Key.Split("|"c)(0)), file.Key.Split("|"c)(1))
-            Next
-        End If
-        Dim action As String = WebUtility.HtmlDecode(Regex.Match(Page, "<form [^>]*action=""([^""]*)""").Groups(1).Value)
-        Return Take(Client.PostAsync(New Uri(Address, action), form).Result)
+        Return values
     End Function
 
     ''' <summary>The name the page posts for a control ID, e.g. ctl00$MainContent$tb_sName.</summary>
