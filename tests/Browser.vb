@@ -85,11 +85,15 @@ Public Class Browser
         Return Page
     End Function
 
-    ''' <summary>Registers a member on Register.aspx, then signs in on a new Browser through Login.aspx.</summary>
+    ''' <summary>Registers the member name through Register.aspx, which signs this visitor in.</summary>
+    Public Sub Register(ByVal name As String)
+        Open("Account/Register.aspx")
+        Post(New Dictionary(Of String, String) From {{"UserName", name}, {"Password", Password}, {"ConfirmPassword", Password}, {"Email", name & "@example.com"}, {"StepNextButtonButton", "Create User"}})
+    End Sub
+
+    ''' <summary>Registers a member, then signs in on a new Browser through Login.aspx.</summary>
     Public Shared Function Member(ByVal name As String) As Browser
-        Dim registering As New Browser()
-        registering.Open("Account/Register.aspx")
-        registering.Post(New Dictionary(Of String, String) From {{"UserName", name}, {"Password", Password}, {"ConfirmPassword", Password}, {"Email", name & "@example.com"}, {"StepNextButtonButton", "Create User"}})
+        Call New Browser().Register(name)
         Dim signedIn As New Browser()
         signedIn.Open("Account/Login.aspx")
         signedIn.Post(New Dictionary(Of String, String) From {{"UserName", name}, {"Password", Password}, {"LoginButton", "Log In"}})
