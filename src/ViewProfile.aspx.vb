@@ -31,19 +31,20 @@ Public Class ViewProfile
             cmd.Parameters.AddWithValue("@f1", Request.QueryString("dinerID"))
             objReader = cmd.ExecuteReader()
 
-            ' Only the first matching row is used.
-            objReader.Read()
-            ' A null value leaves the label unchanged; text is HTML-encoded before display.
-            If Not IsDBNull(objReader.Item("firstName")) Then
-                lb_profile.Text = Server.HtmlEncode(CStr(objReader.Item("firstName")))
-            End If
+            ' Only the first matching row is used; with none, the labels stay empty.
+            If objReader.Read() Then
+                ' A null value leaves the label unchanged; text is HTML-encoded before display.
+                If Not IsDBNull(objReader.Item("firstName")) Then
+                    lb_profile.Text = Server.HtmlEncode(CStr(objReader.Item("firstName")))
+                End If
 
-            If Not IsDBNull(objReader.Item("firstName")) Then
-                lb_comment.Text = Server.HtmlEncode(CStr(objReader.Item("firstName")))
-            End If
+                If Not IsDBNull(objReader.Item("firstName")) Then
+                    lb_comment.Text = Server.HtmlEncode(CStr(objReader.Item("firstName")))
+                End If
 
-            If Not IsDBNull(objReader.Item("firstName")) Then
-                lb_upload.Text = Server.HtmlEncode(CStr(objReader.Item("firstName")))
+                If Not IsDBNull(objReader.Item("firstName")) Then
+                    lb_upload.Text = Server.HtmlEncode(CStr(objReader.Item("firstName")))
+                End If
             End If
 
             objReader.Close()

@@ -75,20 +75,22 @@ Public Class nonLoginDetails
             conn.Open()
             cmd.Parameters.AddWithValue("@f1", Request.Params("ID"))
             reader = cmd.ExecuteReader()
-            reader.Read()
+            ' With no such row, the labels and the link keep what the markup gives them.
+            If reader.Read() Then
+                ' A null field leaves its label with the text from the markup.
+                If Not (IsDBNull(reader("diner_fkid"))) Then
+                    lb_uploadName.Text = CType(reader("diner_fkid"), String)
+                End If
 
-            ' A null field leaves its label with the text from the markup.
-            If Not (IsDBNull(reader("diner_fkid"))) Then
-                lb_uploadName.Text = CType(reader("diner_fkid"), String)
+                If Not (IsDBNull(reader("uploadDate"))) Then
+                    lb_uploadTime.Text = CType(reader("uploadDate"), String)
+                End If
+
+                ' The link uses the same user name shown in lb_uploadName.
+                hpl_uploadUser.NavigateUrl = "ViewProfile.aspx?dinerID=" & reader("diner_fkid")
             End If
 
-            If Not (IsDBNull(reader("uploadDate"))) Then
-                lb_uploadTime.Text = CType(reader("uploadDate"), String)
-            End If
-
-            ' The link uses the same user name shown in lb_uploadName.
-            hpl_uploadUser.NavigateUrl = "ViewProfile.aspx?dinerID=" & reader("diner_fkid")
-
+            reader.Close()
             conn.Close()
 
 

@@ -70,13 +70,15 @@ Namespace System.Data.OleDb
     Public Class OleDbDataReader
 
         Private ReadOnly Reader As SqliteDataReader
+        Private OnRow As Boolean
 
         Friend Sub New(ByVal reader As SqliteDataReader)
             Me.Reader = reader
         End Sub
 
         Public Function Read() As Boolean
-            Return Reader.Read()
+            OnRow = Reader.Read()
+            Return OnRow
         End Function
 
         Public ReadOnly Property HasRows As Boolean
@@ -89,9 +91,11 @@ Namespace System.Data.OleDb
             Reader.Close()
         End Sub
 
-        ''' <summary>The column's value, DBNull for NULL; the name is matched without regard to case.</summary>
+        ''' <summary>The column's value, DBNull for NULL; the name is matched without regard to case.
+        ''' As in OLE DB, there is no value before Read or after it has returned False.</summary>
         Default Public ReadOnly Property Item(ByVal name As String) As Object
             Get
+                If Not OnRow Then Throw New InvalidOperationException("There is no current row.")
                 Return Reader(name)
             End Get
         End Property

@@ -155,6 +155,8 @@ Public Class MemberTests
         Assert.Contains(other, member.Table("DetailsView1"))
         Assert.Contains("Tea lover", member.Table("DataList1"))
         Assert.Contains(">ViewProfile Erguotou</a>", member.Table("DataList2"))
+        member.Open("ViewProfile.aspx?dinerID=" & Browser.Unique("nobody"))
+        Assert.Equal("", member.Text("lb_profile"))
     End Sub
 
     <Fact>

@@ -90,6 +90,8 @@ Public Class PublicTests
         Assert.Equal(uploader, visitor.Text("lb_uploadName"))
         Assert.Contains("2026", visitor.Text("lb_uploadTime"))
         Assert.Contains("id=""ctl00_MainContent_hpl_uploadUser"" href=""ViewProfile.aspx?dinerID=" & uploader & """", visitor.Page)
+        visitor.Open("nonLoginDetails.aspx?ID=0")
+        Assert.Equal("", visitor.Text("lb_uploadName"))
 
         Dim member As Browser = Browser.Member(Browser.Unique("reader"))
         member.Open("nonLoginDetails.aspx?ID=" & id)
