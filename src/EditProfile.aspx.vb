@@ -52,11 +52,11 @@ Public Class EditProfile
             End If
 
             If Not IsDBNull(reader("dateOfBirth")) Then
-                ' Any stored day can be selected below because the day list still holds January's
-                ' 1 to 31.
+                ' The day list is rebuilt for the stored year and month before the day is selected.
                 Dim time As Date = reader("dateOfBirth")
                 ddl_year.SelectedValue = time.Year
                 ddl_month.SelectedValue = time.Month
+                bindDay()
                 ddl_day.SelectedValue = time.Day
             End If
 

@@ -27,6 +27,10 @@ Public Class MemberTests
             {"ddl_year", year}, {"ddl_month", month}, {"ddl_day", day}, {"tb_myDescription", "Poet"}, {"btn_submit", "Save"}}
     End Function
 
+    Private Shared Function DayCount(ByVal page As String) As Integer
+        Return Regex.Matches(Regex.Match(page, "<select name=""[^""]*\$ddl_day"".*?</select>", RegexOptions.Singleline).Value, "<option").Count
+    End Function
+
     Private Shared Sub AssertSignInLinks(ByVal page As String)
         Assert.Contains("href=""Account/Login.aspx"">Log In</a>", page)
         Assert.Contains("href=""Account/Register.aspx"">Register</a>", page)
@@ -70,13 +74,15 @@ Public Class MemberTests
         Dim name As String = Browser.Unique("poet")
         Dim member As Browser = Browser.Member(name)
         Db.Query("UPDATE UserProfile SET firstName = 'Li', lastName = 'Bai', gender = 'Female', nationality = 'Chinese', dateOfBirth = @p1, myDescription = 'Wine' WHERE dinerID = @p0",
-                 name, New Date(1990, 5, 17))
+                 name, New Date(1990, 2, 17))
         member.Open("EditProfile.aspx")
         Dim shown As Dictionary(Of String, String) = member.Form()
-        For Each stored In {"tb_firstName=Li", "tb_lastName=Bai", "ddl_gender=Female", "tb_nationality=Chinese", "ddl_year=1990", "ddl_month=5", "ddl_day=17", "tb_myDescription=Wine"}
+        For Each stored In {"tb_firstName=Li", "tb_lastName=Bai", "ddl_gender=Female", "tb_nationality=Chinese", "ddl_year=1990", "ddl_month=2", "ddl_day=17", "tb_myDescription=Wine"}
             Assert.Equal(stored, stored.Split("="c)(0) & "=" & shown(member.FieldName(stored.Split("="c)(0))))
         Next
+        Assert.Equal(28, DayCount(member.Page))
 
+        member.Post(New Dictionary(Of String, String) From {{"ddl_year", "1988"}, {"__EVENTTARGET", member.FieldName("ddl_year")}})
         member.Post(Profile("1988", "2", "29"), New Dictionary(Of String, Byte()) From {{"fup_protrait|me.png", Png()}})
         Assert.Equal("/MyProfile.aspx?dinerID=" & name, member.Address.PathAndQuery)
         Assert.Equal("Du|Fu|Male|Tang|1988-02-29|Poet", CStr(Db.Query("SELECT firstName || '|' || lastName || '|' || gender || '|' || nationality || '|' || substr(dateOfBirth, 1, 10) || '|' || myDescription FROM UserProfile WHERE dinerID = @p0", name)))
@@ -100,7 +106,7 @@ Public Class MemberTests
     Public Sub EditProfileDaysFollowTheYearAndMonth()
         Dim member As Browser = Browser.Member(Browser.Unique("born"))
         member.Open("EditProfile.aspx")
-        Dim days = Function() Regex.Matches(Regex.Match(member.Page, "<select name=""[^""]*\$ddl_day"".*?</select>", RegexOptions.Singleline).Value, "<option").Count
+        Dim days = Function() DayCount(member.Page)
         Assert.Equal(31, days())
         member.Post(New Dictionary(Of String, String) From {{"ddl_year", "2000"}, {"ddl_month", "2"}, {"__EVENTTARGET", member.FieldName("ddl_month")}})
         Assert.Equal(29, days())
