@@ -64,6 +64,8 @@ Public Class rss
             writer.WriteEndElement()
 
         End While
+        objReader.Close()
+        conn.Close()
 
         ' Close the RSS element.
         writer.WriteEndElement()
