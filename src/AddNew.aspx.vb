@@ -12,6 +12,11 @@ Public Class addNew
 
     Protected Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
 
+        ' The validators run again on the server, for posts that did not pass them in the browser.
+        If Not Page.IsValid Then
+            Exit Sub
+        End If
+
         ' With no upload, FileName is empty, so this yields "." as the extension.
         Dim pictureFormat As String = CStr(getFormate(fup_picture.FileName))
 
@@ -45,7 +50,7 @@ Public Class addNew
         command.Parameters.AddWithValue("@f6", tb_mURL.Text)
         command.Parameters.AddWithValue("@f8", "Pictures/" & pictureName)
         command.Parameters.AddWithValue("@f9", tb_details.Text)
-        command.Parameters.AddWithValue("@f10", Format(Now, "yyyy-MM-dd ") & Format(Now, "HH:mm:ss"))
+        command.Parameters.AddWithValue("@f10", Format(Now, "yyyy-MM-dd HH:mm:ss"))
         command.Parameters.AddWithValue("@f11", User.Identity.Name)
 
         command.ExecuteNonQuery()
