@@ -36,15 +36,20 @@ Public Class MemberTests
         Assert.Contains("href=""Account/Register.aspx"">Register</a>", page)
     End Sub
 
+    ''' <summary>Checks that a sign-in-first page shows visitors the sign-in links, then registers the member name and opens the page as that member.</summary>
+    Private Shared Function MemberPastSignInPage(ByVal signInPage As String, ByVal name As String) As Browser
+        Dim visitor As New Browser()
+        visitor.Open(signInPage)
+        AssertSignInLinks(visitor.Page)
+        Dim member As Browser = Browser.Member(name)
+        member.Open(signInPage)
+        Return member
+    End Function
+
     <Fact>
     Public Sub AddNewSavesThePictureAndTheSpirit()
-        Dim visitor As New Browser()
-        visitor.Open("nonLoginAddNew.aspx")
-        AssertSignInLinks(visitor.Page)
-
         Dim name As String = Browser.Unique("adder")
-        Dim member As Browser = Browser.Member(name)
-        member.Open("nonLoginAddNew.aspx")
+        Dim member As Browser = MemberPastSignInPage("nonLoginAddNew.aspx", name)
         Assert.Equal("/addNew.aspx", member.Address.AbsolutePath)
         Dim before As Date = Now.AddSeconds(-1)
         member.Post(Spirit("AddNew Baijiu"), New Dictionary(Of String, Byte()) From {{"fup_picture|bottle.PNG", Png()}})
@@ -106,26 +111,20 @@ Public Class MemberTests
     Public Sub EditProfileDaysFollowTheYearAndMonth()
         Dim member As Browser = Browser.Member(Browser.Unique("born"))
         member.Open("EditProfile.aspx")
-        Dim days = Function() DayCount(member.Page)
-        Assert.Equal(31, days())
+        Assert.Equal(31, DayCount(member.Page))
         member.Post(New Dictionary(Of String, String) From {{"ddl_year", "2000"}, {"ddl_month", "2"}, {"__EVENTTARGET", member.FieldName("ddl_month")}})
-        Assert.Equal(29, days())
+        Assert.Equal(29, DayCount(member.Page))
         member.Post(New Dictionary(Of String, String) From {{"ddl_year", "2001"}, {"__EVENTTARGET", member.FieldName("ddl_year")}})
-        Assert.Equal(28, days())
+        Assert.Equal(28, DayCount(member.Page))
         member.Post(New Dictionary(Of String, String) From {{"ddl_month", "1"}, {"__EVENTTARGET", member.FieldName("ddl_month")}})
         member.Post(New Dictionary(Of String, String) From {{"ddl_day", "31"}, {"ddl_month", "4"}, {"__EVENTTARGET", member.FieldName("ddl_month")}})
-        Assert.Equal(30, days())
+        Assert.Equal(30, DayCount(member.Page))
     End Sub
 
     <Fact>
     Public Sub MyProfileShowsBasicUserUntilTheFirstSpirit()
-        Dim visitor As New Browser()
-        visitor.Open("nonLgoinMyProfile.aspx")
-        AssertSignInLinks(visitor.Page)
-
         Dim name As String = Browser.Unique("diner")
-        Dim member As Browser = Browser.Member(name)
-        member.Open("nonLgoinMyProfile.aspx")
+        Dim member As Browser = MemberPastSignInPage("nonLgoinMyProfile.aspx", name)
         Assert.Equal("/MyProfile.aspx?dinerID=" & name, member.Address.PathAndQuery)
         Assert.Equal("Basic User", member.Text("lb_userRole"))
         Assert.DoesNotContain("hpl_otherUsers", member.Page)
