@@ -18,7 +18,7 @@ Public Class addNew
         End If
 
         ' With no upload, FileName is empty, so this yields "." as the extension.
-        Dim pictureFormat As String = CStr(getFormate(fup_picture.FileName))
+        Dim pictureFormat As String = getFormate(fup_picture.FileName)
 
         If fup_picture.HasFile Then
             pictureFormat = getPictureFormat(fup_picture)
@@ -80,7 +80,7 @@ Public Class addNew
                 For Each codec As ImageCodecInfo In ImageCodecInfo.GetImageDecoders()
                     If codec.FormatID = img.RawFormat.Guid Then
                         Dim exts As String() = codec.FilenameExtension.Split(New Char() {";"c})
-                        Dim clientExt As String = CStr(getFormate(upload.FileName))
+                        Dim clientExt As String = getFormate(upload.FileName)
                         For Each ext As String In exts
                             If String.Equals(ext.TrimStart("*"c), clientExt, StringComparison.OrdinalIgnoreCase) Then
                                 Return clientExt

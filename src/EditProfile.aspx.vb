@@ -78,7 +78,7 @@ Public Class EditProfile
         ' A non-image upload is dropped silently and the stored portrait is kept, because the
         ' second UPDATE leaves protrait out.
         If fup_protrait.HasFile = True Then
-            Dim extension As String = CStr(getFormate(fup_protrait.FileName))
+            Dim extension As String = getFormate(fup_protrait.FileName)
 
             If isImageExtension(extension) Then
                 ' A new GUID name keeps uploads from overwriting each other; only the extension

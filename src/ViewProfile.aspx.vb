@@ -35,15 +35,15 @@ Public Class ViewProfile
             If objReader.Read() Then
                 ' A null value leaves the label unchanged; text is HTML-encoded before display.
                 If Not IsDBNull(objReader.Item("firstName")) Then
-                    lb_profile.Text = Server.HtmlEncode(CStr(objReader.Item("firstName")))
+                    lb_profile.Text = Server.HtmlEncode(objReader.Item("firstName"))
                 End If
 
                 If Not IsDBNull(objReader.Item("firstName")) Then
-                    lb_comment.Text = Server.HtmlEncode(CStr(objReader.Item("firstName")))
+                    lb_comment.Text = Server.HtmlEncode(objReader.Item("firstName"))
                 End If
 
                 If Not IsDBNull(objReader.Item("firstName")) Then
-                    lb_upload.Text = Server.HtmlEncode(CStr(objReader.Item("firstName")))
+                    lb_upload.Text = Server.HtmlEncode(objReader.Item("firstName"))
                 End If
             End If
 

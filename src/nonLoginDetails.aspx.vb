@@ -79,11 +79,11 @@ Public Class nonLoginDetails
             If reader.Read() Then
                 ' A null field leaves its label with the text from the markup.
                 If Not (IsDBNull(reader("diner_fkid"))) Then
-                    lb_uploadName.Text = CType(reader("diner_fkid"), String)
+                    lb_uploadName.Text = reader("diner_fkid")
                 End If
 
                 If Not (IsDBNull(reader("uploadDate"))) Then
-                    lb_uploadTime.Text = CType(reader("uploadDate"), String)
+                    lb_uploadTime.Text = reader("uploadDate")
                 End If
 
                 ' The link uses the same user name shown in lb_uploadName.
