@@ -83,8 +83,7 @@ Public Class EditProfile
             If isImageExtension(extension) Then
                 ' A new GUID name keeps uploads from overwriting each other; only the extension
                 ' comes from the client's file name.
-                Dim fileGuid As Guid = Guid.NewGuid()
-                fileName = fileGuid.ToString() & extension
+                fileName = Guid.NewGuid().ToString() & extension
                 fup_protrait.SaveAs(Server.MapPath("Pictures") + "/" & fileName)
                 hasPortrait = True
             End If
