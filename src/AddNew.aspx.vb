@@ -38,9 +38,9 @@ Public Class addNew
         ' OleDb binds parameters by position, not name, so the values below must be added in this
         ' column order.
         Dim sqlStmt As String = "INSERT INTO SpiritList (spiritName, spiritPrice, percentageAlochol, producedIn, manufacturer, manuWebsite, picture, detail, uploadDate, diner_fkid) VALUES (@f1,@f2,@f3,@f4,@f5,@f6,@f8,@f9,@f10,@f11)"
-        Dim conString As New OleDbConnection(ConfigurationManager.ConnectionStrings("SpiritConnString").ConnectionString)
-        Dim command As New OleDbCommand(sqlStmt, conString)
-        conString.Open()
+        Dim conn As New OleDbConnection(ConfigurationManager.ConnectionStrings("SpiritConnString").ConnectionString)
+        Dim command As New OleDbCommand(sqlStmt, conn)
+        conn.Open()
 
         command.Parameters.AddWithValue("@f1", tb_sName.Text)
         command.Parameters.AddWithValue("@f2", tb_sPrice.Text)
@@ -54,9 +54,9 @@ Public Class addNew
         command.Parameters.AddWithValue("@f11", User.Identity.Name)
 
         command.ExecuteNonQuery()
-        conString.Close()
+        conn.Close()
         command.Dispose()
-        conString.Dispose()
+        conn.Dispose()
         Response.Redirect("List.aspx")
     End Sub
 
