@@ -67,9 +67,8 @@ Public Class rss
         objReader.Close()
         conn.Close()
 
-        ' Close the RSS element.
+        ' Close the channel element, then the RSS element.
         writer.WriteEndElement()
-        ' Closes channel first, then rss, so every opened element is matched.
         writer.WriteEndElement()
         writer.WriteEndDocument()
 
