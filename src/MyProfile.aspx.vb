@@ -110,7 +110,7 @@ Public Class MyProfile
         If reader1("RoleId") = "2" Then
             lb_userRole.Text = "Basic User"
             hpl_otherUsers.Visible = False
-        ElseIf reader1("RoleID") = "1" Then
+        ElseIf reader1("RoleId") = "1" Then
             lb_userRole.Text = "Super User"
             hpl_otherUsers.Visible = True
         End If
